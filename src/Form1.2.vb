@@ -8,6 +8,11 @@ Public Class Form1
     Public img, img0, img2, img3, img4, img5, img6 As System.Drawing.Image
     Public gx0, gx1, gx2, gx3, gx4, gx5, gx6 As Graphics
 
+    Public Shared Sub Main()
+        Application.Run(My.Forms.Form1)
+
+    End Sub
+
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         ' Stopping the timer first keeps a tick from drawing while the form closes.
         Timer1.Enabled = False
@@ -98,6 +103,7 @@ Public Class Form1
 
         Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation = Microsoft.WindowsCE.Forms.ScreenOrientation.Angle0
 
+        Me.Bounds = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
         PictureBox1.Width = Me.Width : PictureBox1.Height = Me.Height
 
         v = 1 : If vga() = False Then v = 2
@@ -137,7 +143,7 @@ Public Class Form1
 
             ' Saves the bottom 60/v rows before the ruler is drawn, so lineal() can restore them
             ' each time the step changes.
-            img0 = New Bitmap(480 / v, 60 / v) : gx0 = Graphics.FromImage(img0)
+            img0 = New Bitmap(CInt(480 / v), CInt(60 / v)) : gx0 = Graphics.FromImage(img0)
             gx0.DrawImage(img, New Rectangle(0, 0, img0.Width, img0.Height), 0, PictureBox1.Height - 60 / v, img0.Width, img0.Height, GraphicsUnit.Pixel, ia)
 
             lineal()
@@ -146,20 +152,20 @@ Public Class Form1
 
         ' Background patch from (66,28) to (415,97) at VGA, which is 349×69 pixels. Redrawing it
         ' each tick erases the previous bubble.
-        img2 = New Bitmap(415 / v - ix2, 97 / v - iy2) : gx2 = Graphics.FromImage(img2) '66 28   415 97
+        img2 = New Bitmap(CInt(415 / v - ix2), CInt(97 / v - iy2)) : gx2 = Graphics.FromImage(img2) '66 28   415 97
         gx2.DrawImage(img, New Rectangle(0, 0, img2.Width, img2.Height), ix2, iy2, img2.Width, img2.Height, GraphicsUnit.Pixel, ia)
 
-        img3 = New Bitmap(116 / v - ix3, 463 / v - iy3) : gx3 = Graphics.FromImage(img3) '46 176   116 463
+        img3 = New Bitmap(CInt(116 / v - ix3), CInt(463 / v - iy3)) : gx3 = Graphics.FromImage(img3) '46 176   116 463
         gx3.DrawImage(img, New Rectangle(0, 0, img3.Width, img3.Height), ix3, iy3, img3.Width, img3.Height, GraphicsUnit.Pixel, ia)
 
-        img4 = New Bitmap(446 / v - ix4, 307 / v - iy4) : gx4 = Graphics.FromImage(img4) '306 160   446 307
+        img4 = New Bitmap(CInt(446 / v - ix4), CInt(307 / v - iy4)) : gx4 = Graphics.FromImage(img4) '306 160   446 307
         gx4.DrawImage(img, New Rectangle(0, 0, img4.Width, img4.Height), ix4, iy4, img4.Width, img4.Height, GraphicsUnit.Pixel, ia)
 
-        img5 = New Bitmap(449 / v - ix5, 494 / v - iy5) : gx5 = Graphics.FromImage(img5) '304 345   449 494
+        img5 = New Bitmap(CInt(449 / v - ix5), CInt(494 / v - iy5)) : gx5 = Graphics.FromImage(img5) '304 345   449 494
         gx5.DrawImage(img, New Rectangle(0, 0, img5.Width, img5.Height), ix5, iy5, img5.Width, img5.Height, GraphicsUnit.Pixel, ia)
 
 
-        img6 = New Bitmap(275 / v - ix6, 500 / v - iy6) : gx6 = Graphics.FromImage(img6) '163 311   275 500
+        img6 = New Bitmap(CInt(275 / v - ix6), CInt(500 / v - iy6)) : gx6 = Graphics.FromImage(img6) '163 311   275 500
         gx6.DrawImage(img, New Rectangle(0, 0, img6.Width, img6.Height), ix6, iy6, img6.Width, img6.Height, GraphicsUnit.Pixel, ia)
 
     End Sub
@@ -583,13 +589,13 @@ Public Class Form1
             y = Math.Sin(((i * PI) / 180)) * j
             x = Math.Cos(((i * PI) / 180)) * j
 
-            gx1.DrawLine(pe2, w, r, x + w, y + r)
+            gx1.DrawLine(pe2, w, r, CInt(x + w), CInt(y + r))
 
         Next i
 
         ' Drawing from centre minus (wx,wy) to centre plus (wx,wy) gives the full diameter at the
         ' X angle.
-        gx1.DrawLine(pe, w - wx, r - wy, wx + w, wy + r)
+        gx1.DrawLine(pe, CInt(w - wx), CInt(r - wy), CInt(wx + w), CInt(wy + r))
 
         If c2 = False Then gx1.DrawLine(pe, 195 / v, (gyy / 2) + r - (45 / v), 245 / v, (gyy / 2) + r - (45 / v))
         If c2 = True Then gx1.DrawLine(pe, 195 / v, (gzz / 22) + r - (45 / v), 245 / v, (gzz / 22) + r - (45 / v))

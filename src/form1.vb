@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Drawing.Imaging
 Imports Microsoft.WindowsCE.Forms
 
-Public Class Form1
+Public Class Form1v13
     Inherits System.Windows.Forms.Form
 
 #Region " Vom Windows Form Designer generierter Code "
@@ -13,11 +13,6 @@ Public Class Form1
     Public img, img2, img3, img4, img5, img6 As Image
 
     Public gx1, gx2, gx3, gx4, gx5, gx6 As Graphics
-
-    Public Shared Sub Main()
-        Application.Run(My.Forms.Form1)
-
-    End Sub
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
 
