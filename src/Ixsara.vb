@@ -34,21 +34,17 @@ Public Module Ixsara
 
     End Function
 
-    Function inidatei() As String
-
-        Return Pfad & IO.Path.ChangeExtension(exe, ".ini")
-
-    End Function
-
     ''' <summary>
     ''' One value a line: vx, kx, ky, kh, r1, r2, r3, r4, c2, k45. Without the file k45 = 13, so
     ''' that c = a + k45 - 13 is 0 when level on the HTC sensor.
     ''' </summary>
     Public Sub lesen()
 
-        If IO.File.Exists(inidatei) = False Then k45 = 13 : Exit Sub
+        Dim datei As String = Pfad & IO.Path.ChangeExtension(exe, ".ini")
 
-        Dim z() As String = IO.File.ReadAllLines(inidatei)
+        If IO.File.Exists(datei) = False Then k45 = 13 : Exit Sub
+
+        Dim z() As String = IO.File.ReadAllLines(datei)
 
         vx = z(0) : kx = z(1) : ky = z(2)
         kh = z(3) : r1 = z(4) : r2 = z(5) : r3 = z(6) : r4 = z(7)
@@ -58,7 +54,7 @@ Public Module Ixsara
 
     Public Sub speichern()
 
-        IO.File.WriteAllLines(inidatei, New String() {vx, kx, ky, kh, r1, r2, r3, r4, c2, k45})
+        IO.File.WriteAllLines(Pfad & IO.Path.ChangeExtension(exe, ".ini"), New String() {vx, kx, ky, kh, r1, r2, r3, r4, c2, k45})
 
     End Sub
 
