@@ -1,5 +1,3 @@
-Imports Microsoft.WindowsCE.Forms
-
 ''' <summary>The jobs of Wasserwaage 1.6, each started as a user starts them.</summary>
 Public Class ProgrammTests
 
@@ -210,15 +208,15 @@ Public Class ProgrammTests
 
         MitForm1(Sub(f)
                      Klick(f, "MenuItem10_Click")
-                     Assert.Equal(ScreenOrientation.Angle180, SystemSettings.ScreenOrientation)
+                     Assert.Equal(Microsoft.WindowsCE.Forms.ScreenOrientation.Angle180, Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation)
 
-                     SystemSettings.ScreenOrientation = ScreenOrientation.Angle90
+                     Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation = Microsoft.WindowsCE.Forms.ScreenOrientation.Angle90
                      Ticks(f, 1)
-                     Assert.Equal(ScreenOrientation.Angle180, SystemSettings.ScreenOrientation)
+                     Assert.Equal(Microsoft.WindowsCE.Forms.ScreenOrientation.Angle180, Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation)
 
                      Klick(f, "MenuItem9_Click")
                      Ticks(f, 1)
-                     Assert.Equal(ScreenOrientation.Angle0, SystemSettings.ScreenOrientation)
+                     Assert.Equal(Microsoft.WindowsCE.Forms.ScreenOrientation.Angle0, Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation)
                  End Sub)
 
     End Sub
