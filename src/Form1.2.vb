@@ -305,6 +305,7 @@ Public Class Form1
         gx1.FillEllipse(brz, 80 / v, 490 / v, 8 / v, 8 / v)
         gx1.FillEllipse(brz, 426 / v, 303 / v, 8 / v, 8 / v)
         gx1.FillEllipse(brz, 297 / v, 456 / v, 8 / v, 8 / v)
+        brz.Dispose()
 
         a = FormatNumber(Math.Asin(xx / t) * 180 / Math.PI, 0)
         b = FormatNumber(Math.Asin(yy / t) * 180 / Math.PI, 0)
@@ -339,16 +340,9 @@ Public Class Form1
         If r3 = True And c = 0 And d = 0 And sx = False Then piep()
         If r4 = True And c = 45 And sx = False Then piep()
 
-        ' The latch is cleared from c alone. In 45° mode c must reach 47 or more, or 43 or less.
-        ' Otherwise, any c other than 0 clears it.
-        If r4 = True Then
-
-            If c >= 47 Or c <= 43 Then sx = False
-
-        Else
-            If c >= 1 Or c <= -1 Then sx = False
-
-        End If
+        ' The latch clears once the reading has left every position that beeps: X at 0 (r1), Y at 0
+        ' (r2), both at 0 (r3), or X within 44..46 (r4, so c must reach 47 or more, or 43 or less).
+        If Not ((r1 = True And c = 0) Or (r2 = True And d = 0) Or (r3 = True And c = 0 And d = 0) Or (r4 = True And c > 43 And c < 47)) Then sx = False
 
         PictureBox1.Refresh()
         screen()
@@ -728,6 +722,7 @@ Public Class Form1
         Dim frm As New Form3
 
         frm.ShowDialog()
+        frm.Dispose()
 
 
     End Sub
@@ -741,6 +736,7 @@ Public Class Form1
         Dim frm As New Form2
 
         frm.ShowDialog()
+        frm.Dispose()
 
         ReDim dx(10), dy(10)
 

@@ -193,6 +193,7 @@ Public Class Form1v13
         gx1.FillEllipse(brush, CInt(80 / v), CInt(490 / v), CInt(8 / v), CInt(8 / v))
         gx1.FillEllipse(brush, CInt(426 / v), CInt(303 / v), CInt(8 / v), CInt(8 / v))
         gx1.FillEllipse(brush, CInt(297 / v), CInt(456 / v), CInt(8 / v), CInt(8 / v))
+        brush.Dispose()
 
         ' Raw tilt to whole degrees at 2000 units per 180°. Example: 500 gives 45.
         lx = CStr(CInt(x * 180 / 2000))
@@ -239,13 +240,9 @@ Public Class Form1v13
         If r3 = True And lx = 0 And ly = 0 And sx = False Then piep()
         If r4 = True And lx = 45 And sx = False Then piep()
 
-        ' The latch clears only after the reading leaves the target by about 2° (43..47) in 45°
-        ' mode, or by 1° otherwise.
-        If r4 = True Then
-            If lx >= 47 Or lx <= 43 Then sx = False
-        Else
-            If lx >= 1 Or lx <= -1 Then sx = False
-        End If
+        ' The latch clears only after the reading has left every target that beeps: X or Y by 1°,
+        ' and the 45° target by about 2° (43..47).
+        If Not ((r1 = True And lx = 0) Or (r2 = True And ly = 0) Or (r3 = True And lx = 0 And ly = 0) Or (r4 = True And lx > 43 And lx < 47)) Then sx = False
         ' Refresh shows what gx1 drew this tick on screen.
         Me.PictureBox1.Refresh()
         screen()
@@ -486,6 +483,7 @@ Public Class Form1v13
 
         Dim form As New Form2
         form.ShowDialog()
+        form.Dispose()
         Timer1.Enabled = True
 
     End Sub

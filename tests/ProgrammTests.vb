@@ -91,6 +91,16 @@ Public Class ProgrammTests
                      Sensor("0 0 0")
                      Ticks(f, 10)
                      Assert.True(sx)
+
+                     ' Y alone: the latch follows Y, whatever X reads.
+                     r1 = False : r2 = True
+                     Sensor("200 0 0")
+                     Ticks(f, 10)
+                     Assert.True(sx)
+
+                     Sensor("0 300 0")
+                     Ticks(f, 10)
+                     Assert.False(sx)
                  End Sub)
 
     End Sub
