@@ -643,8 +643,7 @@ Public Class Form1
 
         Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation = Microsoft.WindowsCE.Forms.ScreenOrientation.Angle0
 
-        ' 0 and 2 are the enum values of Angle0 and Angle180, which screen() compares against.
-        oldscreen = 0
+        oldscreen = Microsoft.WindowsCE.Forms.ScreenOrientation.Angle0
 
 
     End Sub
@@ -654,7 +653,7 @@ Public Class Form1
 
         Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation = Microsoft.WindowsCE.Forms.ScreenOrientation.Angle180
 
-        oldscreen = 2
+        oldscreen = Microsoft.WindowsCE.Forms.ScreenOrientation.Angle180
 
 
     End Sub

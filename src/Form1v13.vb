@@ -443,7 +443,7 @@ Public Class Form1v13
         Dim laenge As Object, x As Integer, xx, yy As Object, y As Integer, PI, mx, my As Object
 
         laenge = 46 / v
-        PI = 3.141592653589793
+        PI = Math.PI
         ' (219, 447) at VGA scale is the gauge centre. laenge is the radius.
         x = CInt(219 / v)
         y = CInt(447 / v)
