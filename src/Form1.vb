@@ -311,8 +311,8 @@ Public Class Form1
         b = FormatNumber(Math.Asin(yy / t) * 180 / Math.PI, 0)
         ' FormatNumber returns a string; adding numbers to it makes c and d numeric again. The
         ' beep tests below use these offset values.
-        c = CStr(FormatNumber(Math.Asin(xx / t) * 180 / Math.PI, 0) + k45 - w2)
-        d = CStr(FormatNumber(Math.Asin(yy / t) * 180 / Math.PI, 0) + k45 - w2)
+        c = FormatNumber(Math.Asin(xx / t) * 180 / Math.PI, 0) + k45 - w2
+        d = FormatNumber(Math.Asin(yy / t) * 180 / Math.PI, 0) + k45 - w2
 
 
         e2 = 1 + (((k45 * -1) + w2) / c)

@@ -161,17 +161,17 @@ Public Class Form1v13
 
         ' n cycles 1..5, making dx/dy a five-sample ring buffer.
         n = n + 1
-        If n > 5 Then n = CInt(1)
+        If n > 5 Then n = 1
 
         ' kx and ky are offsets added to every raw reading.
-        dx(CInt(n)) = s.TiltX + kx
-        dy(CInt(n)) = s.TiltY + ky
+        dx(n) = s.TiltX + kx
+        dy(n) = s.TiltY + ky
 
         Dim i, x, y, l, lx, ly As Object
 
         For i = 1 To 5
-            x = x + dx(CInt(i))
-            y = y + dy(CInt(i))
+            x = x + dx(i)
+            y = y + dy(i)
         Next i
 
         ' The five samples are averaged to steady the bubble. The sign is flipped so the bubble
@@ -212,12 +212,12 @@ Public Class Form1v13
         If (x > -695) And (x < 695) Then
             ' Dividing by l (5) scales travel. Example at v=1: x=100 puts the bubble at 20+215 =
             ' 235.
-            wasser1(CInt(x / l + 215 / v), CInt(46 / v), CStr(lx))
+            wasser1(x / l + 215 / v, 46 / v, lx)
         End If
 
 
         If (y > -495) And (y < 550) Then
-            wasser2(CInt(50 / v), CInt(y / l + 288 / v), CStr(ly))
+            wasser2(50 / v, y / l + 288 / v, ly)
         End If
 
         If ((x > -400) And (x < 400)) And ((y > -400) And (y < 400)) Then
@@ -254,7 +254,7 @@ Public Class Form1v13
 
         On Error Resume Next
         nn = nn + 1
-        If nn > 20 Then nn = CInt(0)
+        If nn > 20 Then nn = 0
 
         If nn <= 20 Then
             ' The orientation is forced back to Angle0 whenever something else rotated it.
@@ -296,7 +296,7 @@ Public Class Form1v13
         gs = New SolidBrush(Color.GreenYellow)
         f = New Font("Tahoma", 8, FontStyle.Regular)
 
-        wstift.Width = CSng(3 / v)
+        wstift.Width = 3 / v
 
         ' Draw order matters: background snapshot first, then the bubble with white keyed out,
         ' then marks and text on top.
@@ -307,7 +307,7 @@ Public Class Form1v13
         gx1.DrawLine(wstift, CInt(198 / v), CInt(45 / v), CInt(198 / v), CInt(98 / v))
         gx1.DrawLine(wstift, CInt(290 / v), CInt(45 / v), CInt(290 / v), CInt(98 / v))
 
-        gx1.DrawString(grad & "°", f, s, CSng(370 / v), CSng(70 / v))
+        gx1.DrawString(grad & "°", f, s, 370 / v, 70 / v)
 
         gx1.FillEllipse(r, CInt(447 / v), CInt(64 / v), CInt(8 / v), CInt(8 / v))
         ' Int(grad) = 0 lights the green indicator only at whole-degree level.
@@ -332,7 +332,7 @@ Public Class Form1v13
         gs = New SolidBrush(Color.GreenYellow)
         f = New Font("Tahoma", 8, FontStyle.Regular)
 
-        wstift.Width = CSng(3 / v)
+        wstift.Width = 3 / v
 
         ' Same draw order as wasser1: snapshot, bubble, then marks.
         gx1.DrawImage(img3, New Rectangle(ix3, iy3, img3.Width, img3.Height), 0, 0, img3.Width, img3.Height, GraphicsUnit.Pixel, iaa)
@@ -341,7 +341,7 @@ Public Class Form1v13
         gx1.DrawLine(wstift, CInt(52 / v), CInt(350 / v), CInt(105 / v), CInt(350 / v))
         gx1.DrawLine(wstift, CInt(52 / v), CInt(281 / v), CInt(105 / v), CInt(281 / v))
 
-        gx1.DrawString(grad & "°", f, s, CSng(55 / v), CSng(355 / v))
+        gx1.DrawString(grad & "°", f, s, 55 / v, 355 / v)
 
         gx1.FillEllipse(r, CInt(70 / v), CInt(490 / v), CInt(8 / v), CInt(8 / v))
         If Int(grad) = 0 Then gx1.FillEllipse(gs, CInt(80 / v), CInt(490 / v), CInt(8 / v), CInt(8 / v))
@@ -364,12 +364,12 @@ Public Class Form1v13
         s = New SolidBrush(Color.Red)
         gs = New SolidBrush(Color.GreenYellow)
 
-        wstift.Width = CSng(2 / v)
+        wstift.Width = 2 / v
 
         gx1.DrawImage(img4, New Rectangle(ix4, iy4, img4.Width, img4.Height), 0, 0, img4.Width, img4.Height, GraphicsUnit.Pixel, iaa)
         ' x and y are top-left corners. The caller subtracts 25/v so the bubble is centred on the
         ' 50/v circle at (378, 235).
-        gx1.DrawImage(img, New Rectangle(CInt(x), CInt(y), img.Width, img.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
+        gx1.DrawImage(img, New Rectangle(x, y, img.Width, img.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
 
         gx1.DrawLine(wstift, CInt(320 / v), CInt(235 / v), CInt(438 / v), CInt(235 / v))
         gx1.DrawLine(wstift, CInt(378 / v), CInt(174 / v), CInt(378 / v), CInt(293 / v))
@@ -397,15 +397,15 @@ Public Class Form1v13
         gs = New SolidBrush(Color.GreenYellow)
         f = New Font("Tahoma", 8, FontStyle.Regular)
 
-        wstift.Width = CSng(2 / v)
+        wstift.Width = 2 / v
 
         gx1.DrawImage(img5, New Rectangle(ix5, iy5, img5.Width, img5.Height), 0, 0, img5.Width, img5.Height, GraphicsUnit.Pixel, iaa)
         ' Both coordinates come from the x tilt, so the bubble slides along the 45° diagonal.
-        gx1.DrawImage(img, New Rectangle(CInt(x), CInt(y), img.Width, img.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
+        gx1.DrawImage(img, New Rectangle(x, y, img.Width, img.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
 
         gx1.DrawLine(wstift, CInt(348 / v), CInt(418 / v), CInt(348 / v + 30 / v), CInt(418 / v - 30 / v))
         gx1.DrawLine(wstift, CInt(378 / v), CInt(448 / v), CInt(378 / v + 30 / v), CInt(448 / v - 30 / v))
-        gx1.DrawString(grad & "°", f, s, CSng(400 / v), CSng(360 / v))
+        gx1.DrawString(grad & "°", f, s, 400 / v, 360 / v)
 
 
         gx1.FillEllipse(r, CInt(297 / v), CInt(468 / v), CInt(8 / v), CInt(8 / v))
@@ -430,8 +430,8 @@ Public Class Form1v13
         r = New SolidBrush(Color.Red)
         f = New Font("Tahoma", 8, FontStyle.Regular)
 
-        wstift.Width = CSng(2 / v)
-        lstift.Width = CSng(4 / v)
+        wstift.Width = 2 / v
+        lstift.Width = 4 / v
 
         gx1.DrawImage(img6, New Rectangle(ix6, iy6, img6.Width, img6.Height), 0, 0, img6.Width, img6.Height, GraphicsUnit.Pixel, iaa)
 
@@ -445,8 +445,8 @@ Public Class Form1v13
         laenge = 46 / v
         PI = Math.PI
         ' (219, 447) at VGA scale is the gauge centre. laenge is the radius.
-        x = CInt(219 / v)
-        y = CInt(447 / v)
+        x = 219 / v
+        y = 447 / v
 
         xd = gxx
 
@@ -458,19 +458,19 @@ Public Class Form1v13
         For wy = gxx To gxx + 180 Step 2
             mx = Math.Sin(wy * PI / 180) * laenge
             my = Math.Cos(wy * PI / 180) * laenge
-            gx1.DrawLine(lstift, CInt(x), CInt(y), CInt(my + x), CInt(mx + y))
+            gx1.DrawLine(lstift, x, y, CInt(my + x), CInt(mx + y))
 
         Next wy
 
         ' The diameter through the centre at the current tilt.
-        gx1.DrawLine(wstift, CInt(x - yy), CInt(y - xx), (CInt(yy + x)), CInt(xx + y))
+        gx1.DrawLine(wstift, CInt(x - yy), CInt(y - xx), CInt(yy + x), CInt(xx + y))
 
         ' The horizontal bar shifts by half of gyy.
         gx1.DrawLine(wstift, CInt(195 / v), CInt(gyy / 2 + y - 45 / v), CInt(245 / v), CInt(gyy / 2 + y - 45 / v))
 
-        gx1.DrawString("X: " & gxx.ToString & "°", f, s, CSng(190 / v), CSng(320 / v))
+        gx1.DrawString("X: " & gxx.ToString & "°", f, s, 190 / v, 320 / v)
         ' The Y label shows gyy offset by 90.
-        gx1.DrawString("Y: " & (gyy - 90) & "°", f, s, CSng(190 / v), CSng(340 / v))
+        gx1.DrawString("Y: " & (gyy - 90) & "°", f, s, 190 / v, 340 / v)
 
 
     End Sub
