@@ -184,17 +184,14 @@ Public Class Form1
         mouse(11)
 
         Dim pe As New System.Drawing.Pen(System.Drawing.Color.White)
-        Dim gc As New System.Drawing.Pen(System.Drawing.Color.DarkGray)
-        Dim rt As New Pen(System.Drawing.Color.Red)
 
         Dim fn As New System.Drawing.Font("Tahoma", 7, FontStyle.Regular)
         Dim br As New SolidBrush(System.Drawing.Color.White)
-        Dim br2 As New SolidBrush(System.Drawing.Color.Gray)
 
-        Dim a, b
+        Dim a
         Dim i
 
-        Dim x = 0 : a = -1 : b = -1 : i = 0
+        Dim x = 0 : a = -1 : i = 0
 
         Dim ia As New System.Drawing.Imaging.ImageAttributes
 
@@ -250,7 +247,7 @@ Public Class Form1
 
         Dim brz As SolidBrush
 
-        Dim a, b, c, d, e2, i, xx, yy, txx, tyy, w, w1, w2
+        Dim a, b, c, d, e2, i, xx, yy, w, w1, w2
 
         Dim GSI As New SENSORDATA
 
@@ -276,22 +273,22 @@ Public Class Form1
         ' example, xx = 499 with t = 998 gives 30°.
         If c2 = True Then
 
-            txx = xx / 10 * -1
-            tyy = yy / 10 * -1
+            xx = xx / 10 * -1
+            yy = yy / 10 * -1
             t = 496
             w = 2
             w2 = -20
         Else
 
-            txx = xx / 10 * -1
-            tyy = yy / 10 * -1
+            xx = xx / 10 * -1
+            yy = yy / 10 * -1
             t = 998
             w = 1
             w2 = 13
 
         End If
 
-        xx = txx : yy = tyy : w1 = 5
+        w1 = 5
 
         ' Blacks out every indicator dot. A gauge that is not drawn this tick (reading out of
         ' range) therefore shows no dot.
@@ -501,19 +498,9 @@ Public Class Form1
 
         Dim img As System.Drawing.Image = PictureBox5.Image
 
-        Dim a, b
         Dim pe As New System.Drawing.Pen(System.Drawing.Color.Black)
         Dim br, br2, br3 As SolidBrush
         Dim fn As System.Drawing.Font = New System.Drawing.Font("Tahoma", 8, FontStyle.Regular)
-
-        If c2 = True Then
-
-            a = grad : b = grad
-        Else
-
-            a = grad : b = grad
-
-        End If
 
         br = New SolidBrush(Color.Black)
         br2 = New SolidBrush(Color.Red)
@@ -551,14 +538,13 @@ Public Class Form1
 
         Dim pe As New System.Drawing.Pen(System.Drawing.Color.Black)
         Dim pe2 As New System.Drawing.Pen(System.Drawing.Color.SaddleBrown)
-        Dim br, br2 As SolidBrush
+        Dim br As SolidBrush
         Dim fn As System.Drawing.Font = New System.Drawing.Font("Tahoma", 8, FontStyle.Regular)
 
         Dim wx, wy, axx, i, j, PI, x, y
         Dim w, r As Integer
 
         br = New SolidBrush(Color.Black)
-        br2 = New SolidBrush(Color.Red)
 
         pe.Width = 2 / v
         pe2.Width = 4 / v

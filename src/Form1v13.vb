@@ -424,10 +424,9 @@ Public Class Form1v13
 
         Dim wstift As New Pen(Color.Black)
         Dim lstift As New Pen(Color.SaddleBrown)
-        Dim s, r As SolidBrush
+        Dim s As SolidBrush
         Dim f As Font
         s = New SolidBrush(Color.Black)
-        r = New SolidBrush(Color.Red)
         f = New Font("Tahoma", 8, FontStyle.Regular)
 
         wstift.Width = 2 / v
@@ -435,7 +434,7 @@ Public Class Form1v13
 
         gx1.DrawImage(img6, New Rectangle(ix6, iy6, img6.Width, img6.Height), 0, 0, img6.Width, img6.Height, GraphicsUnit.Pixel, iaa)
 
-        Dim wy, xd As Object
+        Dim wy As Object
 
         ' The same 2000-units-per-180° conversion as Timer1_Tick, so the X label matches lx.
         gxx = CInt(gxx * 180 / 2000)
@@ -448,10 +447,8 @@ Public Class Form1v13
         x = 219 / v
         y = 447 / v
 
-        xd = gxx
-
-        xx = Math.Sin(xd * PI / 180) * laenge
-        yy = Math.Cos(xd * PI / 180) * laenge
+        xx = Math.Sin(gxx * PI / 180) * laenge
+        yy = Math.Cos(gxx * PI / 180) * laenge
 
         ' Fills a half-disc of 2°-spaced spokes starting at the tilt angle. Sin goes to the
         ' vertical offset and Cos to the horizontal.
