@@ -654,8 +654,8 @@ Public Class Form1
 
         Panel1.Visible = False
 
-        ' The calibration is stored through ixsara.vx before speichern() writes the settings.
-        ixsara.vx = HScrollBar1.Value
+        ' vx keeps the ruler's step (the scroll bar's value) for speichern() and the next start.
+        Ixsara.vx = HScrollBar1.Value
 
         speichern()
 
